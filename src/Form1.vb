@@ -144,7 +144,7 @@ Public Class Form1
                     Dim comparer = New infoComparer
 
                     Dim dirc As IO.FileInfo() = di.GetFiles()
-                    Array.Sort(dira, comparer)
+                    Array.Sort(dirc, comparer)
 
                     Dim i As Integer
                     For i = 0 To dirc.Length - 1
