@@ -22,8 +22,6 @@ Public Class Form1Tests
         {"mid.png", New DateTime(2024, 3, 5, 14, 59, 9, 7)},
         {"noext", New DateTime(2024, 3, 6, 8, 30, 52, 600)}}
 
-    Private listedNames() As String = {"2024-03-05-09-04-021.jpg", "2024-03-05-11-38-450.txt", "2024-03-05-14-09-007.png", "2024-03-06-08-52-600"}
-
     Public Sub New()
         Directory.CreateDirectory(root)
         form.Show()
@@ -93,7 +91,7 @@ Public Class Form1Tests
 
         ListFolder(folder)
 
-        Assert.Equal(listedNames, form.ListBox1.Items.Cast(Of String)())
+        Assert.Equal({"2024-03-05-09-04-021.jpg", "2024-03-05-11-38-450.txt", "2024-03-05-14-09-007.png", "2024-03-06-08-52-600"}, form.ListBox1.Items.Cast(Of String)())
         Assert.Equal({"zeta.jpg", "alpha.txt", "mid.png", "noext"}, form.ListBox2.Items.Cast(Of String)())
         Assert.Equal("4 files found.", form.Label4.Text)
         Assert.True(form.Button2.Enabled)
