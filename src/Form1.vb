@@ -26,6 +26,7 @@ Public Class Form1
     Dim tempmonth As String
     Dim tempday As String
     Dim temphour As String
+    Dim tempminute As String
     Dim tempsecond As String
     Dim tempmili As String
     Dim tempfilename As String
@@ -49,6 +50,7 @@ Public Class Form1
                     Dim month As String
                     Dim day As String
                     Dim hour As String
+                    Dim minute As String
                     Dim second As String
                     Dim milisecond As String
                     Dim tempfile As String
@@ -93,6 +95,13 @@ Public Class Form1
                             hour = dira(j).CreationTime.Hour.ToString
                         End If
 
+                        'check minute
+                        If dira(j).CreationTime.Minute < 10 Then
+                            minute = "0" & dira(j).CreationTime.Minute.ToString
+                        Else
+                            minute = dira(j).CreationTime.Minute.ToString
+                        End If
+
                         'check second
                         If dira(j).CreationTime.Second < 10 Then
                             second = "0" & dira(j).CreationTime.Second.ToString
@@ -112,9 +121,8 @@ Public Class Form1
                         End If
 
                         'add everything together
-                        nameparts = {dira(j).CreationTime.Year.ToString, "-", month, "-", day, "-", hour, "-", second, "-", milisecond}
-                        ' The name holds year, month, day, hour, second and millisecond. Minutes
-                        ' are not part of it.
+                        nameparts = {dira(j).CreationTime.Year.ToString, "-", month, "-", day, "-", hour, "-", minute, "-", second, "-", milisecond}
+                        ' The name holds year, month, day, hour, minute, second and millisecond.
                         newfname = (String.Concat(nameparts))
 
                         tempname = dira(j).Extension
@@ -220,6 +228,13 @@ Public Class Form1
                             temphour = f(increment).CreationTime.Hour.ToString
                         End If
 
+                        'check minute
+                        If f(increment).CreationTime.Minute < 10 Then
+                            tempminute = "0" & f(increment).CreationTime.Minute.ToString
+                        Else
+                            tempminute = f(increment).CreationTime.Minute.ToString
+                        End If
+
                         'check second
                         If f(increment).CreationTime.Second < 10 Then
                             tempsecond = "0" & f(increment).CreationTime.Second.ToString
@@ -238,7 +253,7 @@ Public Class Form1
                             tempmili = f(increment).CreationTime.Millisecond.ToString
                         End If
 
-                        tempstring = (String.Concat(f(increment).CreationTime.Year.ToString, "-", tempmonth, "-", tempday, "-", temphour, "-", tempsecond, "-", tempmili))
+                        tempstring = (String.Concat(f(increment).CreationTime.Year.ToString, "-", tempmonth, "-", tempday, "-", temphour, "-", tempminute, "-", tempsecond, "-", tempmili))
 
                         count = count + 1
                         ' The counter is padded to four digits. For example, 7 becomes "0007" and
@@ -330,7 +345,8 @@ Public Class Form1
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
 
         ' ListBox1 names do not exist on disk. The file opened is the ListBox2 entry at the same
-        ' index, found in the listed folder.
+        ' index, found in the listed folder. Nothing is opened while nothing is selected.
+        If ListBox1.SelectedIndex = -1 Then Exit Sub
         Dim tempstring As String = dirstring & "\" & ListBox2.Items.Item(ListBox1.SelectedIndex)
         Dim p As New Process()
 
@@ -349,6 +365,7 @@ Public Class Form1
 
     Private Sub ListBox2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox2.DoubleClick
 
+        If ListBox2.SelectedIndex = -1 Then Exit Sub
         Dim tempstring As String = dirstring & "\" & ListBox2.Items.Item(ListBox2.SelectedIndex)
         Dim p As New Process()
 

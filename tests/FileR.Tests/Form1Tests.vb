@@ -14,11 +14,11 @@ Public Class Form1Tests
     Private root As String = Path.Combine(Path.GetTempPath(), "filer-" & Guid.NewGuid().ToString("N"))
     Private form As New Form1
 
-    ' Created in this order, which differs from the names' alphabetical order. The times differ
-    ' in more than their minutes, since the date names carry none.
+    ' Created in this order, which differs from the names' alphabetical order. The first two lie in
+    ' the same hour, and the second has the lower seconds, so only the minutes order them.
     Private files(,) As Object = {
         {"zeta.jpg", New DateTime(2024, 3, 5, 9, 7, 4, 21)},
-        {"alpha.txt", New DateTime(2024, 3, 5, 11, 15, 38, 450)},
+        {"alpha.txt", New DateTime(2024, 3, 5, 9, 15, 2, 450)},
         {"mid.png", New DateTime(2024, 3, 5, 14, 59, 9, 7)},
         {"noext", New DateTime(2024, 3, 6, 8, 30, 52, 600)}}
 
@@ -76,7 +76,11 @@ Public Class Form1Tests
     ' A user's click: the entry is selected, then Click is raised.
     Private Sub ClickEntry(ByVal list As ListBox, ByVal index As Integer)
         list.SelectedIndex = index
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+        Raise(list, "OnClick")
+    End Sub
+
+    Private Sub Raise(ByVal list As ListBox, ByVal method As String)
+        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
     End Sub
 
     <Fact>
@@ -91,7 +95,7 @@ Public Class Form1Tests
 
         ListFolder(folder)
 
-        Assert.Equal({"2024-03-05-09-04-021.jpg", "2024-03-05-11-38-450.txt", "2024-03-05-14-09-007.png", "2024-03-06-08-52-600"}, form.ListBox1.Items.Cast(Of String)())
+        Assert.Equal({"2024-03-05-09-07-04-021.jpg", "2024-03-05-09-15-02-450.txt", "2024-03-05-14-59-09-007.png", "2024-03-06-08-30-52-600"}, form.ListBox1.Items.Cast(Of String)())
         Assert.Equal({"zeta.jpg", "alpha.txt", "mid.png", "noext"}, form.ListBox2.Items.Cast(Of String)())
         Assert.Equal("4 files found.", form.Label4.Text)
         Assert.True(form.Button2.Enabled)
@@ -112,7 +116,7 @@ Public Class Form1Tests
         Dim messages As List(Of String) = Press(form.Button2, True)
 
         Assert.Equal("Successfully renamed 4 files, to date created order." & Chr(13) & "Files were saved to: " & destination, Assert.Single(messages))
-        Dim expected() As String = {"2024-03-05-09-04-021-0001.jpg", "2024-03-05-11-38-450-0002.txt", "2024-03-05-14-09-007-0003.png", "2024-03-06-08-52-600-0004"}
+        Dim expected() As String = {"2024-03-05-09-07-04-021-0001.jpg", "2024-03-05-09-15-02-450-0002.txt", "2024-03-05-14-59-09-007-0003.png", "2024-03-06-08-30-52-600-0004"}
         Assert.Equal(expected, Directory.GetFiles(destination).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
         For i As Integer = 0 To expected.Length - 1
             Assert.Equal("content of " & files(i, 0), IO.File.ReadAllText(Path.Combine(destination, expected(i))))
@@ -127,6 +131,10 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ClickingAnEntrySelectsTheSameIndexInTheOtherList()
+        'double-clicking before anything is listed opens nothing
+        Raise(form.ListBox1, "OnDoubleClick")
+        Raise(form.ListBox2, "OnDoubleClick")
+
         ListFolder(MakeFolder("source"))
 
         ClickEntry(form.ListBox1, 2)
