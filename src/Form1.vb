@@ -54,7 +54,7 @@ Public Class Form1
                     Dim second As String
                     Dim milisecond As String
                     Dim tempfile As String
-                    Dim tempname As String
+                    Dim extension As String
                     Dim newfname As String
                     Dim nameparts() As String
 
@@ -125,13 +125,13 @@ Public Class Form1
                         ' The name holds year, month, day, hour, minute, second and millisecond.
                         newfname = (String.Concat(nameparts))
 
-                        tempname = dira(j).Extension
+                        extension = dira(j).Extension
 
                         'check for file-types
                         If dira(j).Extension.Length > 1 Then
                             ' An extension of one character or less is a lone dot or nothing, so
                             ' it is not appended.
-                            newfname = newfname & tempname
+                            newfname = newfname & extension
                         End If
 
                         ' These names exist only for display. They carry no sequence number,
