@@ -306,8 +306,8 @@ Public Class Form1
                     Exit Sub
                 End Try
 
-                ' Chr(13) puts the destination path on its own line.
-                MsgBox("Successfully renamed " & filecounter.ToString & " files, to date created order." & Chr(13) & "Files were saved to: " & FolderBrowserDialog2.SelectedPath.ToString)
+                ' vbCr puts the destination path on its own line.
+                MsgBox("Successfully renamed " & filecounter.ToString & " files, to date created order." & vbCr & "Files were saved to: " & FolderBrowserDialog2.SelectedPath.ToString)
                 ProgressBar1.Value = 0
 
             End If
