@@ -307,7 +307,7 @@ Public Class Form1
                 End Try
 
                 ' vbCr puts the destination path on its own line.
-                MsgBox("Successfully renamed " & filecounter.ToString & " files, to date created order." & vbCr & "Files were saved to: " & FolderBrowserDialog2.SelectedPath.ToString)
+                MsgBox("Successfully renamed " & filecounter.ToString & " files, to date created order." & vbCr & "Files were saved to: " & FolderBrowserDialog2.SelectedPath)
                 ProgressBar1.Value = 0
 
             End If
